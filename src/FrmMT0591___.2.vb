@@ -4,7 +4,7 @@ Option Explicit On
 Partial Public Class FrmMT0591_変更
     Inherits System.Windows.Forms.Form
 
-    Private Sub FrmMT0591_変更_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmMT0591_変更_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         glblM(1) = lblM01
         glblM(2) = lblM02
@@ -335,7 +335,7 @@ Partial Public Class FrmMT0591_変更
         gchkM(80) = ChkM80
 
     End Sub
-    Private Sub FrmMT0591_変更_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FrmMT0591_変更_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         CntHP.mcntHP_Init()
         CntFP.mcntFP_Init()
@@ -389,7 +389,7 @@ Partial Public Class FrmMT0591_変更
         Call sub処理開始()
 
     End Sub
-    Private Sub FrmMT0591_変更_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FrmMT0591_変更_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' Keys.F1 is 112 and Keys.F12 is 123, so only F1 to F12 pass and become 1 to 12 (F12: 123
         ' - 112 + 1 = 12). Exit Sub keeps function keys out of the arrow and Enter handling below.

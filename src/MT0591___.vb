@@ -20,7 +20,7 @@ Partial Public Class FrmMT0591_変更
     ''' </summary>
     Public Shift_JIS As System.Text.Encoding          'ADD 2009/05/07 NOTEの置き換え(XmlData)
     Public serializer As System.Xml.Serialization.XmlSerializer    'ADD 2009/05/07 NOTEの置き換え(XmlData)
-    Private Fkey() As Boolean
+    Private Fkey(24) As Boolean
     Private mstrdata() As String
     Private Const C_F確定 As Integer = 12
 

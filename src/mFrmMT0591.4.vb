@@ -157,13 +157,7 @@ Partial Public Class mFrmMT0591
                  gintData_DENP <> gintBack_DENP Then
                     ' Reached when any of the five key values differs from the last saved key. The
                     ' previous line becomes the end of its slip and this line opens the next slip
-                    ' number.
-                    If gblnSEQ_ERR(intSEQ) = False Then
-                        If gudtURTZ(i_Line).mintERR > 0 Then
-                            gblnSEQ_ERR(intSEQ) = True
-                        End If
-                    End If
-
+                    ' number; its error is counted for the new slip below.
                     gudtURTZ(i_Line - 1).mintLine = 999
 
                     intSEQ = intSEQ + 1
