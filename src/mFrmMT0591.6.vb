@@ -173,7 +173,7 @@ Partial Public Class mFrmMT0591
             If intUKEI_SFlag = 0 Then
                 ' 原売上売価(合計)計算
                 gudtURTZ(i).mdecUKEI = gudtURTZ(i).mdecURKEI + gudtURTZ(i).mdecNEBK
-                intUKEIS_SFlag = 1
+                intUKEI_SFlag = 1
             End If
         End If
 

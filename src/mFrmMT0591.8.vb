@@ -420,7 +420,7 @@ L_500_Read_Stream:
 
 		' Flag 1 takes the store from the file. Otherwise the selected stores are copied into
 		' gintTenpo starting at index 1.
-		If gudt項目Data(2).intFlag = 1 Then
+		If gudt項目Data(3).intFlag = 1 Then
 			'店舗が申請店舗の場合（ファイル格納時、店舗指定）
 			blnRtn = Fnc実行処理_Main()
 		ElseIf gFrm店舗選択.mintTenpo_Max = 0 Then

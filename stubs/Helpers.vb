@@ -71,13 +71,9 @@ Namespace frmPassWord
             CancelButton = btnCancel
         End Sub
 
-        Private Sub mfrmPassWord_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
-            txtPassWord.Text = ""
-            txtPassWord.Focus()
-        End Sub
-
         Private Sub mfrmPassWord_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
             If DialogResult <> DialogResult.OK OrElse Not Integer.TryParse(txtPassWord.Text, mintPassWord) Then mintPassWord = -1
+            txtPassWord.Text = ""
         End Sub
     End Class
 End Namespace

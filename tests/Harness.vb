@@ -31,11 +31,15 @@ Public Module Harness
         End Get
     End Property
 
-    ''' <summary>Fresh tables with the example masters, settings, screen definition and work folders.</summary>
-    Public Sub Prepare(Optional ByVal csv As String = Nothing)
-        Sql("TRUNCATE msgmf, systm, tenpomf, regmf, bumonmf, tantomf, siiremf, makermf, classmf, hinbanmf, snamemf, mixmt, kmf, taxmf, syohnmf, urtzm, urtzt")
-        Sql(File.ReadAllText(Path.Combine(Root, "src", "DB", "schema.sql")).Substring(File.ReadAllText(Path.Combine(Root, "src", "DB", "schema.sql")).IndexOf("INSERT INTO msgmf")))
-        Sql(File.ReadAllText(Path.Combine(Root, "example", "masters.sql")))
+    ''' <summary>Fresh tables with the example masters (unless keepDb), settings, screen definition,
+    ''' work folders and import file.</summary>
+    Public Sub Prepare(Optional ByVal csv As String = Nothing, Optional ByVal keepDb As Boolean = False)
+        If Not keepDb Then
+            Dim schema As String = File.ReadAllText(Path.Combine(Root, "src", "DB", "schema.sql"))
+            Sql("TRUNCATE msgmf, systm, tenpomf, regmf, bumonmf, tantomf, siiremf, makermf, classmf, hinbanmf, snamemf, mixmt, kmf, taxmf, syohnmf, urtzm, urtzt")
+            Sql(schema.Substring(schema.IndexOf("INSERT INTO msgmf")))
+            Sql(File.ReadAllText(Path.Combine(Root, "example", "masters.sql")))
+        End If
         Dim settings As String = File.ReadAllText(Path.Combine(Root, "src", "INI", "初期設定.xml")).Replace("Database=mate;", "Database=mate_test;").Replace("/tmp/MT0591", Work)
         File.WriteAllText(Path.Combine(Bin, "INI", "初期設定.xml"), settings)
         File.WriteAllText(DefFile, File.ReadAllText(Path.Combine(Root, "example", "MT0591_売上CSV取込.xml"), SJIS).Replace("/tmp/MT0591/", Work & "/"), SJIS)
@@ -173,6 +177,7 @@ Public Module Harness
 
     ''' <summary>Each modal form is answered once, later on its own thread, so nested dialogs are answered too.</summary>
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs)
+        mHandled.RemoveWhere(Function(x) Not x.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse Not f.Modal OrElse mHandled.Contains(f) Then Continue For
             Dim act As Action(Of Form) = Nothing
