@@ -9,4 +9,4 @@ INSERT INTO syohnmf (kaisya, tenpo, cd, name, dkin, dkins, ukin, ukins, bumon, u
   (1, 0, 4901234567894, 'お茶 500ml', 80, 88, 100, 110, 10, 1),
   (1, 0, 4901234567900, 'ノート', 150, 165, 200, 220, 20, 1),
   (1, 1, 45123450, '店内パン', 50, 55, 120, 132, 10, 1);
-INSERT INTO kmf     VALUES (1, 1001, 2000000000015, '会員 一郎');
+INSERT INTO kmf     VALUES (1, 1001, 20001, '会員 一郎');

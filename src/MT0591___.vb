@@ -220,8 +220,8 @@ Partial Public Class FrmMT0591_変更
                     GoTo Exit_Final
                 End If
 
-                '最後の前の\を捜す
-                index = .FileName.LastIndexOf("\")
+                '最後のパス区切りを捜す
+                index = .FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 '最後の文字から後がファイル名
                 strWK2 = .FileName.Substring(index + 1)
                 'ファイル名のチェック
@@ -516,7 +516,7 @@ Exit_Final:
                     GoTo Exit_Final
                 End If
 
-                index = .FileName.LastIndexOf("\")
+                index = .FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 '最後の文字から後がファイル名
                 'ファイル名のチェック 2009/05/07 NOTEの置き換え(LIKE演算子)
                 StrWK = .FileName.Substring(index + 1)
