@@ -170,7 +170,9 @@ Public Module Harness
     Private Sub ClickMsgBox(ByVal f As Form, ByVal result As DialogResult)
         Messages.Add(CStr(Member(f, "msgbox_text")))
         Dim buttons() As Button = CType(Member(f, "buttons"), Button())
-        buttons.First(Function(b) b IsNot Nothing AndAlso (b.DialogResult = result OrElse result = DialogResult.None)).PerformClick()
+        Dim btn As Button = buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = result)
+        If btn Is Nothing Then btn = buttons(0)
+        btn.PerformClick()
     End Sub
 
     Private ReadOnly mHandled As New HashSet(Of Form)
