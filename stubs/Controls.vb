@@ -57,6 +57,9 @@ Namespace cntFkeyPanel
                     For i As Integer = 1 To 12
                         Dim intSlot As Integer = i + (intMode - 1) * 12
                         mbtnKey(i).Text = mcntFPstrL_NAME(intSlot) & vbCrLf & mcntFPstrB_NAME(intSlot)
+                        ' A key switched off while it has the focus hands the focus to the form, so
+                        ' the keyboard still reaches the form's key handler.
+                        If Not mcntFPintF_FUNC(intSlot) AndAlso mbtnKey(i).Focused AndAlso FindForm() IsNot Nothing Then FindForm().ActiveControl = Nothing
                         mbtnKey(i).Enabled = mcntFPintF_FUNC(intSlot)
                         mbtnKey(i).BackColor = mcntFPcolBColor(intSlot)
                         mbtnKey(i).ForeColor = mcntFPcolFColor(intSlot)
