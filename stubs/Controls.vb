@@ -25,10 +25,9 @@ Namespace cntFkeyPanel
         Private ReadOnly mpbrBar As New ProgressBar With {.Location = New Point(710, 70), .Size = New Size(296, 20)}
 
         Public Sub New()
-            Size = New Size(1012, 100)
             For i As Integer = 1 To 12
                 Dim intKey As Integer = i
-                mbtnKey(i) = New Button With {.Location = New Point(4 + (i - 1) * 84, 4), .Size = New Size(80, 60), .Enabled = False}
+                mbtnKey(i) = New Button With {.Enabled = False}
                 AddHandler mbtnKey(i).Click, Sub() Press(intKey + (mintLayer - 1) * 12)
                 AddHandler mbtnKey(i).MouseEnter, Sub() RaiseEvent cntFkey_Mouse(True, intKey)
                 AddHandler mbtnKey(i).MouseLeave, Sub() RaiseEvent cntFkey_Mouse(False, intKey)
@@ -36,6 +35,18 @@ Namespace cntFkeyPanel
             Next
             Controls.Add(mlblMsg)
             Controls.Add(mpbrBar)
+            Size = New Size(1012, 100)
+        End Sub
+
+        ''' <summary>The 12 keys share the panel's width.</summary>
+        Protected Overrides Sub OnResize(ByVal e As EventArgs)
+            MyBase.OnResize(e)
+            Dim intW As Integer = (Width - 8) \ 12
+            For i As Integer = 1 To 12
+                If mbtnKey(i) IsNot Nothing Then mbtnKey(i).SetBounds(4 + (i - 1) * intW, 4, intW - 4, 60)
+            Next
+            mlblMsg.Width = Width - 312
+            mpbrBar.Left = Width - 302
         End Sub
 
         Public Sub mcntFP_Init()
