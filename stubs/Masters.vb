@@ -6,14 +6,32 @@
 '------------------------------------------------------------------------------
 Imports Npgsql
 
-Namespace clsTENPO
-    Public Class mclsTENPO
+Namespace clsMaster
+    ''' <summary>What the master classes with a key loader share: the connection, the common object,
+    ''' the company and the query of the key columns.</summary>
+    Public MustInherit Class mclsMaster
         Public mcnnMate As NpgsqlConnection
         Public mobjcommDB As clsCommDB.mclsCommDB
         Public mintKAISYA As Integer
+        Private ReadOnly mstrKeySql As String
+
+        Protected Sub New(ByVal strKeySql As String)
+            mstrKeySql = strKeySql
+        End Sub
+
+        ''' <summary>Fills the key columns the caller added to dt with the company's rows.</summary>
         Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT cd FROM tenpomf WHERE kaisya = @p0", mintKAISYA)
+            Return FillKeys(mcnnMate, dt, mstrKeySql, mintKAISYA)
         End Function
+    End Class
+End Namespace
+
+Namespace clsTENPO
+    Public Class mclsTENPO
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT cd FROM tenpomf WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
 
@@ -26,14 +44,12 @@ Namespace clsBUMON
     End Structure
 
     Public Class mclsBUMON
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKaisya As Integer
+        Inherits clsMaster.mclsMaster
         Public mudtBUMON(0) As udtBUMON
 
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT cd FROM bumonmf WHERE kaisya = @p0", mintKaisya)
-        End Function
+        Public Sub New()
+            MyBase.New("SELECT cd FROM bumonmf WHERE kaisya = @p0")
+        End Sub
 
         Public Sub sub部門_Clear_All()
             mudtBUMON = New udtBUMON(0) {}
@@ -52,17 +68,15 @@ End Namespace
 
 Namespace clsTANTO
     Public Class mclsTANTO
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKAISYA As Integer
+        Inherits clsMaster.mclsMaster
         Public mlngCD As Long
         Public mstrTANTO_Name As String
         Public mintLevel As Integer
         Public mintPassWord As Integer
 
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT cd FROM tantomf WHERE kaisya = @p0", mintKAISYA)
-        End Function
+        Public Sub New()
+            MyBase.New("SELECT cd FROM tantomf WHERE kaisya = @p0")
+        End Sub
 
         ''' <summary>Name, level and password of staff mlngCD; False when there is none.</summary>
         Public Function fncTANTO_Check() As Boolean
@@ -78,12 +92,10 @@ End Namespace
 
 Namespace clsSIIRE
     Public Class mclsSIIRE
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKAISYA As Integer
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT cd FROM siiremf WHERE kaisya = @p0", mintKAISYA)
-        End Function
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT cd FROM siiremf WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
 
@@ -116,45 +128,37 @@ End Namespace
 
 Namespace clsMAKER
     Public Class mclsMAKER
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKaisya As Integer
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT cd FROM makermf WHERE kaisya = @p0", mintKaisya)
-        End Function
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT cd FROM makermf WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
 
 Namespace clsCLASS
     Public Class mclsCLASS
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKaisya As Integer
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT cd FROM classmf WHERE kaisya = @p0", mintKaisya)
-        End Function
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT cd FROM classmf WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
 
 Namespace clsHINBAN
     Public Class mclsHINBAN
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKAISYA As Integer
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT maker, hinban FROM hinbanmf WHERE kaisya = @p0", mintKAISYA)
-        End Function
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT maker, hinban FROM hinbanmf WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
 
 Namespace clsSNAME
     Public Class mclsSNAME
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKaisya As Integer
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT main, sub FROM snamemf WHERE kaisya = @p0", mintKaisya)
-        End Function
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT main, sub FROM snamemf WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
 
@@ -251,11 +255,12 @@ End Namespace
 
 Namespace clsREGMF
     Public Class mclsREGMF
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKaisya As Integer
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT tenpo, regno FROM regmf WHERE kaisya = @p0")
+        End Sub
         Public Function FncREGMF_DataTable_Get_2(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT tenpo, regno FROM regmf WHERE kaisya = @p0", mintKaisya)
+            Return fncSQL_DataTable_Index_Get(dt)
         End Function
     End Class
 End Namespace
@@ -299,11 +304,9 @@ End Namespace
 
 Namespace clsMIXMT
     Public Class mclsMIXMT
-        Public mcnnMate As NpgsqlConnection
-        Public mobjcommDB As clsCommDB.mclsCommDB
-        Public mintKAISYA As Integer
-        Public Function fncSQL_DataTable_Index_Get(ByVal dt As DataTable) As Boolean
-            Return FillKeys(mcnnMate, dt, "SELECT tenpo, cd FROM mixmt WHERE kaisya = @p0", mintKAISYA)
-        End Function
+        Inherits clsMaster.mclsMaster
+        Public Sub New()
+            MyBase.New("SELECT tenpo, cd FROM mixmt WHERE kaisya = @p0")
+        End Sub
     End Class
 End Namespace
