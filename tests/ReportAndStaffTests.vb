@@ -60,17 +60,25 @@ Public Class ReportAndStaffTests
         Assert.Equal(5, text.Split(ChrW(10)).Count(Function(s) s.Contains("未処理エラー ,")))
     End Sub
 
+    Private Shared Sub ChooseStaff(ByVal index As Integer)
+        Answer(Of frmMASTER_GET.mfrmMASTER_GET)(Sub(d)
+                                                    d.lstMaster.SelectedIndex = index
+                                                    d.btnOK.PerformClick()
+                                                End Sub)
+    End Sub
+
+    Private Shared Sub GivePassword(ByVal text As String)
+        Answer(Of frmPassWord.mfrmPassWord)(Sub(p)
+                                                p.txtPassWord.Text = text
+                                                p.btnOK.PerformClick()
+                                            End Sub)
+    End Sub
+
     <Fact>
     Public Sub ShiftF1_ChangesStaff_AfterTheirPassword()
         Prepare()
-        Answer(Of frmMASTER_GET.mfrmMASTER_GET)(Sub(d)
-                                                    d.lstMaster.SelectedIndex = 1
-                                                    d.btnOK.PerformClick()
-                                                End Sub)
-        Answer(Of frmPassWord.mfrmPassWord)(Sub(p)
-                                                p.txtPassWord.Text = "1234"
-                                                p.btnOK.PerformClick()
-                                            End Sub)
+        ChooseStaff(1)
+        GivePassword("1234")
         RunMain(Sub(f)
                     Press(f, Keys.F1, shift:=True)
                     Assert.Equal("00002", f.CntHP.mcntHP_NAME(8))
@@ -82,14 +90,8 @@ Public Class ReportAndStaffTests
     <Fact>
     Public Sub ShiftF1_WrongPasswordIsRefused()
         Prepare()
-        Answer(Of frmMASTER_GET.mfrmMASTER_GET)(Sub(d)
-                                                    d.lstMaster.SelectedIndex = 1
-                                                    d.btnOK.PerformClick()
-                                                End Sub)
-        Answer(Of frmPassWord.mfrmPassWord)(Sub(p)
-                                                p.txtPassWord.Text = "1111"
-                                                p.btnOK.PerformClick()
-                                            End Sub)
+        ChooseStaff(1)
+        GivePassword("1111")
         AnswerMsgBox(DialogResult.OK)
         Answer(Of frmMASTER_GET.mfrmMASTER_GET)(Sub(d) d.btnCancel.PerformClick())
         RunMain(Sub(f) Press(f, Keys.F1, shift:=True))
@@ -101,14 +103,8 @@ Public Class ReportAndStaffTests
     Public Sub ShiftF5_Settings_WrongPasswordCloses_RightOneStaysUntilF1()
         Prepare()
         Dim stayed As Boolean
-        Answer(Of frmPassWord.mfrmPassWord)(Sub(p)
-                                                p.txtPassWord.Text = "1"
-                                                p.btnOK.PerformClick()
-                                            End Sub)
-        Answer(Of frmPassWord.mfrmPassWord)(Sub(p)
-                                                p.txtPassWord.Text = "5963"
-                                                p.btnOK.PerformClick()
-                                            End Sub)
+        GivePassword("1")
+        GivePassword("5963")
         Answer(Of FrmMT0591_設定)(Sub(s)
                                      stayed = s.Visible
                                      Press(s, Keys.F1)
