@@ -21,8 +21,8 @@ Namespace cntFkeyPanel
 
         Private mintLayer As Integer = 1
         Private ReadOnly mbtnKey(12) As Button
-        Private ReadOnly mlblMsg As New Label With {.Location = New Point(4, 70), .Size = New Size(700, 24)}
-        Private ReadOnly mpbrBar As New ProgressBar With {.Location = New Point(710, 70), .Size = New Size(296, 20)}
+        Private ReadOnly mlblMsg As New Label
+        Private ReadOnly mpbrBar As New ProgressBar
 
         Public Sub New()
             For i As Integer = 1 To 12
@@ -38,15 +38,16 @@ Namespace cntFkeyPanel
             Size = New Size(1012, 100)
         End Sub
 
-        ''' <summary>The 12 keys share the panel's width.</summary>
-        Protected Overrides Sub OnResize(ByVal e As EventArgs)
-            MyBase.OnResize(e)
+        ''' <summary>The 12 keys share the panel's width, placed when the panel lays out (after
+        ''' the form's font scaling has sized the panel and its children).</summary>
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
             Dim intW As Integer = (Width - 8) \ 12
             For i As Integer = 1 To 12
                 If mbtnKey(i) IsNot Nothing Then mbtnKey(i).SetBounds(4 + (i - 1) * intW, 4, intW - 4, 60)
             Next
-            mlblMsg.Width = Width - 312
-            mpbrBar.Left = Width - 302
+            mlblMsg.SetBounds(4, 70, Width - 312, 24)
+            mpbrBar.SetBounds(Width - 302, 70, 296, 20)
         End Sub
 
         Public Sub mcntFP_Init()

@@ -71,6 +71,11 @@ Namespace frmPassWord
             CancelButton = btnCancel
         End Sub
 
+        ''' <summary>The one instance is shown again and again: each showing starts in the box.</summary>
+        Private Sub mfrmPassWord_Activated(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+            txtPassWord.Focus()
+        End Sub
+
         Private Sub mfrmPassWord_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
             If DialogResult <> DialogResult.OK OrElse Not Integer.TryParse(txtPassWord.Text, mintPassWord) Then mintPassWord = -1
             txtPassWord.Text = ""
