@@ -513,11 +513,11 @@ Partial Public Class FrmMT0591_変更
         Fnc設定_Check = True
 
         Dim msg As MsgBoxResult
-        ' Row 1 is never checked. Column 0 only shows a notice and does not fail the check. CInt
-        ' throws on an empty or non-numeric column text.
+        ' Row 1 is never checked. Column 0 only shows a notice and does not fail the check. Val
+        ' reads an empty column text as 0.
         For i = 2 To 74
             If gChkT(i).Checked = True Then
-                If CInt(gtxtC(i).Text) = 0 Then
+                If Val(gtxtC(i).Text) = 0 Then
                     MsgBox(glblM(i).Text & " 列 ０ は、無視されます。")
                 Else
                     ' j starts after i, so each pair is compared once. Rows 5 and 16 both on
@@ -525,7 +525,7 @@ Partial Public Class FrmMT0591_変更
                     For j = i + 1 To 74
                         If i <> j Then
                             If gChkT(j).Checked = True Then
-                                If CInt(gtxtC(i).Text) = CInt(gtxtC(j).Text) Then
+                                If Val(gtxtC(i).Text) = Val(gtxtC(j).Text) Then
                                     msg = MsgBox(glblM(i).Text & " と " & glblM(j).Text & "が、同一列を参照しています。", MsgBoxStyle.OkCancel)
                                     ' Only Cancel fails the check. OK on every prompt still
                                     ' returns True. Setting i and j past 74 ends both loops at

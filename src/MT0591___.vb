@@ -103,9 +103,8 @@ Partial Public Class FrmMT0591_変更
             ' Row i reaches its data item only through the Tag set in sub定義_Disp.
             index = gtxtC(i).Tag
             gudt項目Data(index).intFlag = gChkT(i).Checked * (-1)
-            ' The text converts to Integer implicitly, so an empty or non-numeric column throws
-            ' here.
-            gudt項目Data(index).intColam = gtxtC(i).Text
+            ' Val reads an empty column as 0, the column that is ignored.
+            gudt項目Data(index).intColam = Val(gtxtC(i).Text)
             gudt項目Data(index).intCheck = gchkM(i).Checked * (-1)
 
             'URTZMから引用する場合
@@ -139,8 +138,8 @@ Partial Public Class FrmMT0591_変更
         With gobjCommDB
             .mstrCSV_Write_Path = gstrAPL_PATH + "\INI"
             .mstrCSV_Write_Title = Replace(Replace(gHeaderTitle, "　", ""), " ", "") + "_" + gstrPGMID + "_定義書込み"
-            .mstrCSV_Write_File_Name = "MT0591*.XML"
-            .mstrCSV_Write_Name = "MT0591*.XML"
+            .mstrCSV_Write_File_Name = "MT0591_*.XML"
+            .mstrCSV_Write_Name = "MT0591_*.XML"
             ' This is cleared so the path is set only by a confirmed choice in the dialog.
             .mstrCSV_Write_File_Name = Nothing
 
@@ -410,9 +409,9 @@ Exit_Final:
         Hedtext = gudt項目Data(gtxtC(intI).Tag).strDummy + ","
         Hedtext = Hedtext + gudt項目Data(gtxtC(intI).Tag).strName + ","
         Hedtext = Hedtext + Format(((gChkT(intI).Checked * (-1))), "0000") + ","
-        ' The column is zero-padded to at least 3 digits, so 7 becomes "007". CInt throws on blank
-        ' or non-numeric text.
-        Hedtext = Hedtext + Format(CInt(gtxtC(intI).Text), "000") + ","
+        ' The column is zero-padded to at least 3 digits, so 7 becomes "007"; a blank column is
+        ' written as "000".
+        Hedtext = Hedtext + Format(CInt(Val(gtxtC(intI).Text)), "000") + ","
         Hedtext = Hedtext + Format(((gchkM(intI).Checked * (-1))), "0000") + ","
         Hedtext = Hedtext + Format(gudt項目Data(gtxtC(intI).Tag).intNumeric, "0000") + ","
         Hedtext = Hedtext + Format(gudt項目Data(gtxtC(intI).Tag).intZero, "0000") + ","
@@ -570,11 +569,12 @@ Exit_Final:
                 ''appファイルが上書きされている場合、XmlSerializerはInvalidOperationExceptionをスローする
                 With gobjCommDB
                     ' Any failure in reading, converting or showing the data lands here. It shows
-                    ' message 90 and closes the form.
+                    ' message 90, closes the form and fails the load.
                     If .FncGET_MSG(90, 90) = True Then                                      'チェックデジットは正常ではありません。
                         MsgBox(.mstrMsg_1)
                     End If
                 End With
+                Fnc定義_File_Read = False
 
                 sr.Close()
 

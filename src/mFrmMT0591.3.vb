@@ -944,7 +944,10 @@ Partial Public Class mFrmMT0591
             Fs_READ = IO.File.Open(gstrReadFile, IO.FileMode.Open, IO.FileAccess.ReadWrite)
             gblnRead_File_Lock = True
 
-        Else
+        End If
+
+        ' A failed check, or a load that stopped part way (blnGO False), fails as a whole.
+        If blnGO = False Then
 
             ' Each stream is closed only when its lock flag is set, and the flag is cleared at
             ' once. This keeps a later failure from closing the same stream twice, and lets the

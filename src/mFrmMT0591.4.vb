@@ -39,56 +39,63 @@ Partial Public Class mFrmMT0591
 
         Me.CntFP.Refresh()
 
-        'レコードの終わりになるまで繰り返し
-        Do While freader.Peek() <> -1
-            'データは自動的にPeek()の位置に専用ファイルポインタが進んでいきます
-            strRecData = freader.ReadLine()
-            strFileData_Bu = Split(strRecData, ",")
-            intLineCo = intLineCo + 1
-            If intLineCo = 1 Then
-                If gint1LineFlag > 0 And intLineCo = 1 And gstr種別 <> "" Then
-                    If strFileData_Bu(0).Trim = gstr種別.Trim Then
+        ' The reader is closed even when a line throws, so the file is not left held.
+        Try
+            'レコードの終わりになるまで繰り返し
+            Do While freader.Peek() <> -1
+                'データは自動的にPeek()の位置に専用ファイルポインタが進んでいきます
+                strRecData = freader.ReadLine()
+                strFileData_Bu = Split(strRecData, ",")
+                intLineCo = intLineCo + 1
+                If intLineCo = 1 Then
+                    If gint1LineFlag > 0 And intLineCo = 1 And gstr種別 <> "" Then
+                        If strFileData_Bu(0).Trim = gstr種別.Trim Then
+                        Else
+                            MsgBox("ファイルの種別が違います。")
+                            FncCSV読込処理_GO = False
+                            Exit Do
+                        End If
+                    End If
+                    If gint1LineFlag > 0 Or gint2LineFlag > 0 Then
                     Else
-                        MsgBox("ファイルの種別が違います。")
-                        FncCSV読込処理_GO = False
-                        Exit Do
+                        intMCo = intMCo + 1
+                        FncCSV_Data_処理(strRecData, intMCo)
                     End If
                 End If
-                If gint1LineFlag > 0 Or gint2LineFlag > 0 Then
-                Else
+                If intLineCo = 2 Then
+                    If gint1LineFlag > 0 And gint2LineFlag > 0 Then
+                    Else
+                        intMCo = intMCo + 1
+                        FncCSV_Data_処理(strRecData, intMCo)
+                    End If
+                End If
+                If intLineCo > 2 Then
                     intMCo = intMCo + 1
                     FncCSV_Data_処理(strRecData, intMCo)
                 End If
-            End If
-            If intLineCo = 2 Then
-                If gint1LineFlag > 0 And gint2LineFlag > 0 Then
-                Else
-                    intMCo = intMCo + 1
-                    FncCSV_Data_処理(strRecData, intMCo)
+
+                ' Labels are repainted only at every 100th data line, such as 100, 200 and 300; the
+                ' final values are written after the loop.
+                dspCnt = intMCo Mod 100
+                If dspCnt = 0 Then
+                    lblOK_Co.Text = Format(gintOK_Co, "#,##0") '正常件数（編集用）
+                    lblOKNG_Co.Text = Format(gintOKNG_Co, "#,##0")   '正常件数（不可分）
+                    lblNG_CO.Text = Format(gintNG_Co, "#,##0")
+                    lblOK_Co.Refresh()
+                    lblOKNG_Co.Refresh()
+                    lblNG_CO.Refresh()
                 End If
-            End If
-            If intLineCo > 2 Then
-                intMCo = intMCo + 1
-                FncCSV_Data_処理(strRecData, intMCo)
-            End If
 
-            ' Labels are repainted only at every 100th data line, such as 100, 200 and 300; the
-            ' final values are written after the loop.
-            dspCnt = intMCo Mod 100
-            If dspCnt = 0 Then
-                lblOK_Co.Text = Format(gintOK_Co, "#,##0") '正常件数（編集用）
-                lblOKNG_Co.Text = Format(gintOKNG_Co, "#,##0")   '正常件数（不可分）
-                lblNG_CO.Text = Format(gintNG_Co, "#,##0")
-                lblOK_Co.Refresh()
-                lblOKNG_Co.Refresh()
-                lblNG_CO.Refresh()
+                Me.CntFP.mcntFPintPbar(1) = intMCo       '処理スタート件数
+                Me.CntFP.cntsubFP_Disp(6)
+            Loop
+            ' A load stopped part way has no rows for the slip numbering.
+            If FncCSV読込処理_GO = True Then
+                SubITEM_SEQ_Set()
             End If
-
-            Me.CntFP.mcntFPintPbar(1) = intMCo       '処理スタート件数
-            Me.CntFP.cntsubFP_Disp(6)
-        Loop
-        SubITEM_SEQ_Set()
-        freader.Close()
+        Finally
+            freader.Close()
+        End Try
 
         lblOK_Co.Text = Format(gintOK_Co, "#,##0") '正常件数（編集用）
         lblOKNG_Co.Text = Format(gintOKNG_Co, "#,##0")   '正常件数（不可分）
@@ -203,17 +210,17 @@ Partial Public Class mFrmMT0591
             End If
             'UPGRADE_WARNING: 配列 gudtURTZT の下限が 0 から 1 に変更されました。 のヘルプをクリックしてください。
             ReDim Preserve gudtURTZT(intSEQ)
-            gudtURTZT(intSEQ).mintSDATE = gintData_SDATE
-            gudtURTZT(intSEQ).mintTENPO = gintData_TENPO
-            gudtURTZT(intSEQ).mintREGNO = gintData_REGNO
-            gudtURTZT(intSEQ).mintKUBN = gintData_KUBN
-            gudtURTZT(intSEQ).mintDENP = gintData_DENP
+            ' The key goes under the line's own slip: a total line has already moved intSEQ on.
+            gudtURTZT(gudtURTZ(i_Line).mintSEQ).mintSDATE = gintData_SDATE
+            gudtURTZT(gudtURTZ(i_Line).mintSEQ).mintTENPO = gintData_TENPO
+            gudtURTZT(gudtURTZ(i_Line).mintSEQ).mintREGNO = gintData_REGNO
+            gudtURTZT(gudtURTZ(i_Line).mintSEQ).mintKUBN = gintData_KUBN
+            gudtURTZT(gudtURTZ(i_Line).mintSEQ).mintDENP = gintData_DENP
 
         Next
 
-        ' The counts are rebuilt per line after the slip checks. Any non-zero mintERR, including
-        ' 1, counts as an error here, while gintOKNG_Co is not reset and keeps its value from the
-        ' read pass.
+        ' The counts are rebuilt per line after the slip checks. mintERR 1 is not counted here,
+        ' as gintOKNG_Co is not reset and keeps those lines from the read pass.
         gintOK_Co = 0   '正常件数
         gintNG_Co = 0   '不正確数
 
@@ -245,7 +252,7 @@ Partial Public Class mFrmMT0591
             End If
             If gudtURTZ(i_Line).mintERR = 0 Then
                 gintOK_Co = gintOK_Co + 1   '正常件数
-            Else
+            ElseIf gudtURTZ(i_Line).mintERR <> 1 Then
                 gintNG_Co = gintNG_Co + 1   '不正確分
             End If
 
@@ -466,9 +473,9 @@ Partial Public Class mFrmMT0591
         FncZero_check = True
         If intNumeric = 1 Then
             If intZero = 1 Then
-                ' CLng rounds to the nearest whole number with halves going to even, so 0.4 and
-                ' 0.5 both count as zero. It throws OverflowException beyond the Long range.
-                If CLng(strData) = 0 Then
+                ' Rounding goes to the nearest whole number with halves going to even, so 0.4 and
+                ' 0.5 both count as zero. A Double holds values beyond the Long range.
+                If Math.Round(CDbl(strData)) = 0 Then
                     FncZero_check = False
                 Else
                 End If
@@ -490,7 +497,7 @@ Partial Public Class mFrmMT0591
             ' intByte is a digit count, so 5 gives 99999. Only the upper bound is tested, so
             ' negative values pass at any length.
             lngMAX = (10 ^ intByte) - 1
-            If CLng(strData) > lngMAX Then
+            If Math.Round(CDbl(strData)) > lngMAX Then
                 FncByte_check = False
             End If
         End If

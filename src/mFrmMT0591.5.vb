@@ -23,7 +23,7 @@ Partial Public Class mFrmMT0591
 
         ' Several checks read fields set by earlier calls. Register (4), barcode (18) and mix (19)
         ' use the store from 3. The totals (30-35) use the quantity and prices from 23-29. Fields
-        ' 37-39 use 36, and 40 uses 5. Fields must arrive in that order, or the checks compare
+        ' 37-40 use 36. Fields must arrive in that order, or the checks compare
         ' against stale or zero values.
         With gudtURTZ(intLine)
             Select Case intXml
@@ -74,7 +74,7 @@ Partial Public Class mFrmMT0591
                             ' Date (2), store, register, class (5) and mix errors always use 9.
                             ' The other checks use gintERRType.
                             .mintERR = gintERRType
-                            .mstrErr = .mstrErr & "," & strName & "(" & .mintTENPO & ")"
+                            .mstrErr = .mstrErr & "," & strName & "(" & .mlngKYAKU & ")"
                         End If
                     End If
 
@@ -83,7 +83,7 @@ Partial Public Class mFrmMT0591
                     If intFlg = 1 Then
                         If FncCCD_Check(.mlngCCD) = False Then
                             .mintERR = gintERRType
-                            .mstrErr = .mstrErr & "," & strName & "(" & .mintTENPO & ")"
+                            .mstrErr = .mstrErr & "," & strName & "(" & .mlngCCD & ")"
                         End If
                     End If
                     '20150202 CCD⇒得意先CD
@@ -269,7 +269,7 @@ Partial Public Class mFrmMT0591
                             .mstrErr = .mstrErr & "," & strName & "(C)"
                     End Select
                 Case 40 : .mdecMIXANBN = CDec(strData.Trim)
-                    Select Case .mintKUBN
+                    Select Case .mintNKUBN
                         Case 3
                         Case Else
                             .mintERR = gintERRType

@@ -54,6 +54,18 @@ Public Class DefinitionTests
     End Sub
 
     <Fact>
+    Public Sub F12_ClearedColumnOfATickedRow_IsIgnoredColumn()
+        Prepare()
+        Answer(Of FrmMT0591_変更)(Sub(d)
+                                     gtxtC(RowKosu).Text = ""
+                                     Press(d, Keys.F12)
+                                 End Sub)
+        RunMain(Sub(f) Press(f, Keys.F9, shift:=True))
+        Assert.Equal({"数量 : 列 ０ は、無視されます。"}, Messages.ToArray())
+        Assert.Equal(0, gudt項目Data(23).intColam)
+    End Sub
+
+    <Fact>
     Public Sub F9Write_F8ReadBack_Initialise_AndForeignNameRefused()
         Prepare()
         Dim file As String = Work & "/OUT/MT0591_test.xml"

@@ -45,6 +45,27 @@ Public Class LoadRuleTests
     End Sub
 
     <Fact>
+    Public Sub TotalLine_ClosesItsSlipWithoutADuplicate()
+        Prepare(Csv(Good(3251, 1), MainTests.L(1, 3251, 999, 1, "4901234567894", 10, "2", "110", "220"), Good(3252, 1)))
+        RunMain(Sub(f) Press(f, Keys.F10))
+        Assert.Equal({"0", "0", "0"}, MainTests.Errors())
+    End Sub
+
+    <Fact>
+    Public Sub KindLineMismatch_FailsTheLoadAndResetsTheScreen()
+        Prepare(Csv(Good(3261, 1), Good(3262, 1), Good(3263, 1)))
+        File.WriteAllText(Work & "/READ_OK_FILE/OK_売上File_" & Today.ToString("yyyyMMdd") & ".csv", "")
+        RunMain(Sub(f)
+                    gint1LineFlag = 1
+                    Press(f, Keys.F10)
+                    Assert.True(f.CntFP.mcntFPintF_FUNC(10))
+                    Press(f, Keys.F10)
+                End Sub)
+        ' The second try finds the import and OK files released, not in use.
+        Assert.Equal({"ファイルの種別が違います。", "ファイルの種別が違います。"}, Messages.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub SecondImportOfTheSameSlips_IsMarkedRegistered()
         Prepare(Csv(Good(3301, 1), Good(3302, 1)))
         RunMain(Sub(f)
@@ -88,6 +109,21 @@ Public Class LoadRuleTests
             Assert.Equal(1100D, .mdecUKEIS)
             Assert.Equal(80D, .mdecDKIN)
         End With
+    End Sub
+
+    <Fact>
+    Public Sub MixAllocation_FollowsTheDiscountClass()
+        ' 値引区分 in column 9, ミックス按分 5 in column 17: class 3 takes it, class 1 does not.
+        Prepare(Csv("1,20261215,101500,3601,1,1,1,4901234567894,3,10,2,110,88,220,1,0,5",
+                    "1,20261215,101500,3602,1,1,1,4901234567894,1,10,2,110,88,220,1,0,5"))
+        RunMain(Sub(f)
+                    gudt項目Data(36).intFlag = 1 : gudt項目Data(36).intColam = 9
+                    gudt項目Data(40).intFlag = 1 : gudt項目Data(40).intColam = 17
+                    gintMax_URTZMcolam = 17
+                    Press(f, Keys.F10)
+                End Sub)
+        Assert.Equal({"0", "9,ミックス按分(C)"}, MainTests.Errors())
+        Assert.Equal(5D, gudtURTZ(1).mdecMIXANBN)
     End Sub
 
     <Fact>
