@@ -260,12 +260,12 @@ Exit_Final:
         ' edited values.
         Call SubXml書出し_Set()
 
-        Dim mstrWriter As System.IO.StreamWriter
+        Dim fsWrite As System.IO.StreamWriter
         ' False overwrites any existing file. Shift_JIS must already be set, matching the encoding
         ' used for reading.
-        mstrWriter = New System.IO.StreamWriter(strFile, False, Shift_JIS)
-        serializer.Serialize(mstrWriter, mXml画面定義)
-        mstrWriter.Close()
+        fsWrite = New System.IO.StreamWriter(strFile, False, Shift_JIS)
+        serializer.Serialize(fsWrite, mXml画面定義)
+        fsWrite.Close()
 
         MsgBox("売上ＣＳＶ取込定義ファイル" + vbCrLf + vbCrLf + _
                strFile + " を登録しました。　")                             'MOD 2009/05/07 NOTEの置き換え(MsgBox関数)
@@ -403,21 +403,21 @@ Exit_Final:
         strName = Headtext + ","
     End Sub
     Private Sub SubXML_1line_Item(ByRef strName As String, ByVal intI As Integer)
-        Dim Hedtext As String
+        Dim Itemtext As String
         ' The flag, column and total check come from row intI's controls. The name and fixed
         ' attributes come from the item its Tag points to.
-        Hedtext = gudt項目Data(gtxtC(intI).Tag).strDummy + ","
-        Hedtext = Hedtext + gudt項目Data(gtxtC(intI).Tag).strName + ","
-        Hedtext = Hedtext + Format(((gChkT(intI).Checked * (-1))), "0000") + ","
+        Itemtext = gudt項目Data(gtxtC(intI).Tag).strDummy + ","
+        Itemtext = Itemtext + gudt項目Data(gtxtC(intI).Tag).strName + ","
+        Itemtext = Itemtext + Format(((gChkT(intI).Checked * (-1))), "0000") + ","
         ' The column is zero-padded to at least 3 digits, so 7 becomes "007"; a blank column is
         ' written as "000".
-        Hedtext = Hedtext + Format(CInt(Val(gtxtC(intI).Text)), "000") + ","
-        Hedtext = Hedtext + Format(((gchkM(intI).Checked * (-1))), "0000") + ","
-        Hedtext = Hedtext + Format(gudt項目Data(gtxtC(intI).Tag).intNumeric, "0000") + ","
-        Hedtext = Hedtext + Format(gudt項目Data(gtxtC(intI).Tag).intZero, "0000") + ","
-        Hedtext = Hedtext + Format(gudt項目Data(gtxtC(intI).Tag).intByte, "0000") + ","
-        Hedtext = Hedtext + Format(gudt項目Data(gtxtC(intI).Tag).intNull, "0") + ","
-        strName = Hedtext
+        Itemtext = Itemtext + Format(CInt(Val(gtxtC(intI).Text)), "000") + ","
+        Itemtext = Itemtext + Format(((gchkM(intI).Checked * (-1))), "0000") + ","
+        Itemtext = Itemtext + Format(gudt項目Data(gtxtC(intI).Tag).intNumeric, "0000") + ","
+        Itemtext = Itemtext + Format(gudt項目Data(gtxtC(intI).Tag).intZero, "0000") + ","
+        Itemtext = Itemtext + Format(gudt項目Data(gtxtC(intI).Tag).intByte, "0000") + ","
+        Itemtext = Itemtext + Format(gudt項目Data(gtxtC(intI).Tag).intNull, "0") + ","
+        strName = Itemtext
     End Sub
 #End Region
 #Region "定義書読込み(ローカル)"

@@ -152,7 +152,7 @@ Partial Class FrmMT0591_変更
         Me.lblM28 = New System.Windows.Forms.Label()
         Me.ChkT28 = New System.Windows.Forms.CheckBox()
         Me.TxtC28 = New NnsTextBox.NnsTextBox()
-        Me.CheckBox28 = New System.Windows.Forms.CheckBox()
+        Me.ChkM28 = New System.Windows.Forms.CheckBox()
         Me.lblM29 = New System.Windows.Forms.Label()
         Me.ChkT29 = New System.Windows.Forms.CheckBox()
         Me.TxtC29 = New NnsTextBox.NnsTextBox()
@@ -937,11 +937,11 @@ Partial Class FrmMT0591_変更
         Me.TxtC28.Name = "TxtC28"
         Me.TxtC28.Size = New System.Drawing.Size(36, 19)
         Me.TxtC28.TabIndex = 86
-        Me.CheckBox28.Location = New System.Drawing.Point(472, 302)
-        Me.CheckBox28.Name = "CheckBox28"
-        Me.CheckBox28.Size = New System.Drawing.Size(20, 20)
-        Me.CheckBox28.TabIndex = 87
-        Me.CheckBox28.Tag = "28"
+        Me.ChkM28.Location = New System.Drawing.Point(472, 302)
+        Me.ChkM28.Name = "ChkM28"
+        Me.ChkM28.Size = New System.Drawing.Size(20, 20)
+        Me.ChkM28.TabIndex = 87
+        Me.ChkM28.Tag = "28"
         Me.lblM29.Location = New System.Drawing.Point(258, 326)
         Me.lblM29.Name = "lblM29"
         Me.lblM29.Size = New System.Drawing.Size(128, 18)
@@ -1924,7 +1924,7 @@ Partial Class FrmMT0591_変更
             Me.TxtC21, Me.ChkM21, Me.lblM22, Me.ChkT22, Me.TxtC22, Me.ChkM22, Me.lblM23, Me.ChkT23, _
             Me.TxtC23, Me.ChkM23, Me.lblM24, Me.ChkT24, Me.TxtC24, Me.ChkM24, Me.lblM25, Me.ChkT25, _
             Me.TxtC25, Me.ChkM25, Me.lblM26, Me.ChkT26, Me.TxtC26, Me.ChkM26, Me.lblM27, Me.ChkT27, _
-            Me.TxtC27, Me.ChkM27, Me.lblM28, Me.ChkT28, Me.TxtC28, Me.CheckBox28, Me.lblM29, Me.ChkT29, _
+            Me.TxtC27, Me.ChkM27, Me.lblM28, Me.ChkT28, Me.TxtC28, Me.ChkM28, Me.lblM29, Me.ChkT29, _
             Me.TxtC29, Me.ChkM29, Me.lblM30, Me.ChkT30, Me.TxtC30, Me.ChkM30, Me.lblM31, Me.ChkT31, _
             Me.TxtC31, Me.ChkM31, Me.lblM32, Me.ChkT32, Me.TxtC32, Me.ChkM32, Me.lblM33, Me.ChkT33, _
             Me.TxtC33, Me.ChkM33, Me.lblM34, Me.ChkT34, Me.TxtC34, Me.ChkM34, Me.lblM35, Me.ChkT35, _
@@ -2127,7 +2127,7 @@ Partial Class FrmMT0591_変更
     Friend WithEvents ChkT30 As System.Windows.Forms.CheckBox
     Friend WithEvents ChkM29 As System.Windows.Forms.CheckBox
     Friend WithEvents ChkT29 As System.Windows.Forms.CheckBox
-    Friend WithEvents CheckBox28 As System.Windows.Forms.CheckBox
+    Friend WithEvents ChkM28 As System.Windows.Forms.CheckBox
     Friend WithEvents ChkT28 As System.Windows.Forms.CheckBox
     Friend WithEvents ChkM27 As System.Windows.Forms.CheckBox
     Friend WithEvents ChkT27 As System.Windows.Forms.CheckBox

@@ -17,9 +17,7 @@ Partial Public Class FrmMT0591_変更
         glblM(9) = lblM09
         glblM(10) = lblM10
         glblM(11) = lblM11
-        ' Slot 12 of every control array is filled only through C_F確定. F12 is handled as Case 12,
-        ' so the constant and the literal 12 must stay equal or slot 12 stays unset.
-        glblM(C_F確定) = lblM12
+        glblM(12) = lblM12
         glblM(13) = lblM13
         glblM(14) = lblM14
         glblM(15) = lblM15
@@ -100,7 +98,7 @@ Partial Public Class FrmMT0591_変更
         gChkT(9) = ChkT09
         gChkT(10) = ChkT10
         gChkT(11) = ChkT11
-        gChkT(C_F確定) = ChkT12
+        gChkT(12) = ChkT12
         gChkT(13) = ChkT13
         gChkT(14) = ChkT14
         gChkT(15) = ChkT15
@@ -181,7 +179,7 @@ Partial Public Class FrmMT0591_変更
         gtxtC(9) = TxtC09
         gtxtC(10) = TxtC10
         gtxtC(11) = TxtC11
-        gtxtC(C_F確定) = TxtC12
+        gtxtC(12) = TxtC12
         gtxtC(13) = TxtC13
         gtxtC(14) = TxtC14
         gtxtC(15) = TxtC15
@@ -262,7 +260,7 @@ Partial Public Class FrmMT0591_変更
         gchkM(9) = ChkM09
         gchkM(10) = ChkM10
         gchkM(11) = ChkM11
-        gchkM(C_F確定) = ChkM12
+        gchkM(12) = ChkM12
         gchkM(13) = ChkM13
         gchkM(14) = ChkM14
         gchkM(15) = ChkM15
@@ -278,9 +276,7 @@ Partial Public Class FrmMT0591_変更
         gchkM(25) = ChkM25
         gchkM(26) = ChkM26
         gchkM(27) = ChkM27
-        ' Slot 28 takes CheckBox28, not a ChkM-named box. Rename that control only together with
-        ' this line.
-        gchkM(28) = CheckBox28
+        gchkM(28) = ChkM28
         gchkM(29) = ChkM29
         gchkM(30) = ChkM30
         gchkM(31) = ChkM31

@@ -453,7 +453,7 @@ Partial Public Class FrmMT0591_変更
         gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm9 = strData(9)
         gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm10 = strData(10)
         gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm11 = strData(11)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm12 = strData(C_F確定)
+        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm12 = strData(12)
         gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm13 = strData(13)
         gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm14 = strData(14)
         gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm15 = strData(15)

@@ -96,7 +96,7 @@ Public Class RptMT0591_Out
 
     End Sub
     '－－ データ取得処理（レコード毎の処理） --
-    Private Sub RptMt0713_Out2_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
+    Private Sub RptMT0591_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
         Dim intIdx As Integer
 
         'データの終端チェック

@@ -215,7 +215,7 @@ Partial Public Class mFrmMT0591
 
 	Private Function FncTaxSyori(ByVal intDate As Integer, ByVal intTaxNo As Integer, ByVal intTaxKubn As Integer, _
 		ByVal intHasu As Integer, ByVal blnIN As Boolean, ByVal decSouData As Decimal) As Decimal
-		Dim intTax As Decimal
+		Dim decTax As Decimal
 		Dim decTmp As Decimal
 
 		decTmp = decSouData
@@ -229,15 +229,15 @@ Partial Public Class mFrmMT0591
 					' RITU1 applies when ZDATE is 0 or later than the sales date, and RITU2
 					' applies from ZDATE onward.
 					If (.mintZDATE = 0) Or (.mintZDATE > intDate) Then
-						intTax = .mdecRITU1
+						decTax = .mdecRITU1
 					Else
-						intTax = .mdecRITU2
+						decTax = .mdecRITU2
 					End If
 					If blnIN = True Then
 						With gobj共通TAX
 							.mdecTAXOutData = decSouData
 							.mintInType = intHasu
-							.mintTAX = intTax
+							.mintTAX = decTax
 							.subTAXIN()
 						End With
 						decTmp = gobj共通TAX.mdecTAXInData
@@ -245,7 +245,7 @@ Partial Public Class mFrmMT0591
 						With gobj共通TAX
 							.mdecTAXInData = decSouData
 							.mintInType = intHasu
-							.mintTAX = intTax
+							.mintTAX = decTax
 							.subTAXOut()
 						End With
 						decTmp = gobj共通TAX.mdecTAXOutData

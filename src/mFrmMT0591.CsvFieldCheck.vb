@@ -10,7 +10,7 @@ Partial Public Class mFrmMT0591
         '戻り値　：True:正常　False:異常
         '----------------------------------------------------------------------------
 
-        Dim intRetCd As Boolean = True
+        Dim blnRetCd As Boolean = True
 
         Dim strName As String = ""
         Dim intFlg As Integer = 0
@@ -337,7 +337,7 @@ Partial Public Class mFrmMT0591
 
         ' The result is always True. Field errors are recorded only in mintERR and mstrErr, so
         ' callers must inspect the line rather than the return value.
-        Return intRetCd
+        Return blnRetCd
 
     End Function
 

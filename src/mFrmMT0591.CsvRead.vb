@@ -484,12 +484,12 @@ Partial Public Class mFrmMT0591
     End Function
 
     Private Function FncByte_check(strData As String, intByte As Integer, intnumeric As Integer) As Boolean
-        Dim lngCnt As Integer
+        Dim intCnt As Integer
         FncByte_check = True
         If intnumeric = 0 Then
             ' Counts Shift_JIS bytes, so a full-width character uses two: "あいう" is 6 bytes.
-            lngCnt = System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(strData)
-            If lngCnt > intByte Then
+            intCnt = System.Text.Encoding.GetEncoding("Shift_JIS").GetByteCount(strData)
+            If intCnt > intByte Then
                 FncByte_check = False
             End If
         Else

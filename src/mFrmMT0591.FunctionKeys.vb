@@ -103,8 +103,8 @@ Partial Public Class mFrmMT0591
                 ' The report form is shown only when subPDFFile_Out returns 0. Any other result
                 ' skips the PDF run.
                 If intOpNo = 0 Then
-                    Const conPrintTypePrinter = 3
-                    gintPrintType = conPrintTypePrinter
+                    Const conPrintTypePDF = 3
+                    gintPrintType = conPrintTypePDF
                     Call frmRptPrint.ShowDialog()
                     frmRptPrint = Nothing
                 End If
