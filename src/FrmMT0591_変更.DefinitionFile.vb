@@ -188,7 +188,6 @@ Partial Public Class FrmMT0591_変更
     ''' the pattern.
     ''' </summary>
     Private Function Fnc定義_write_File_Get() As Integer
-        Dim StrWK As String
         Dim strWK2, strWK3 As String
         Dim intRtn As Integer
         Dim index As Integer
@@ -211,9 +210,6 @@ Partial Public Class FrmMT0591_変更
 
             '[ファイル保存]ダイアログボックスを表示する
             If .ShowDialog() = DialogResult.OK Then
-
-                'ファイル名の取得
-                StrWK = Path.GetFileNameWithoutExtension(.FileName)
 
                 If gobjCommDB.mstrCSV_Write_Name = vbNullString Then
                     GoTo Exit_Final
@@ -371,12 +367,10 @@ Exit_Final:
     Private Function Fnc文字列(ByVal strdata As String, ByVal intI As Integer) As String
         Dim Datas() As Byte                             'DEL 2009/05/07 NOTEの置き換え(Option Strict用に設定)
         Dim sjisEnc As System.Text.Encoding
-        Dim byteCount As Integer
         Dim strRtn As String
 
         strRtn = ""
         sjisEnc = System.Text.Encoding.GetEncoding("shift_jis")       'shift_jis
-        byteCount = sjisEnc.GetByteCount(strdata)
         Datas = sjisEnc.GetBytes(strdata)
         ' This cuts by bytes, not characters. Full-width characters take 2 bytes and half-width
         ' ones 1, so 27 bytes hold 13 full-width characters plus one half-width. The input must
@@ -507,9 +501,6 @@ Exit_Final:
 
             'ダイアログボックスを表示する
             If .ShowDialog() = DialogResult.OK Then
-
-                'ファイル名の取得
-                StrWK = Path.GetFileNameWithoutExtension(.FileName)
 
                 If gobjCommDB.mstrCSV_Raed_Name = vbNullString Then
                     GoTo Exit_Final

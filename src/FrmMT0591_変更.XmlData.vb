@@ -392,25 +392,23 @@ Partial Public Class FrmMT0591_変更
     '****************************************************************************
     Private Sub sub各項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
 
-        Dim intIdx As Integer
-        intIdx = intI
 
         ' The line needs at least eight fields, 0 to 7, and field 0 is the label, which is
         ' skipped. Only the name is trimmed. Fields 2 to 7 are the numeric codes laid out above.
-        gudt項目Data(intIdx).strName = strData(1).Trim
-        gudt項目Data(intIdx).intFlag = strData(2)
-        gudt項目Data(intIdx).intColam = strData(3)
-        gudt項目Data(intIdx).intCheck = strData(4)
-        gudt項目Data(intIdx).intNumeric = strData(5)
-        gudt項目Data(intIdx).intZero = strData(6)
-        gudt項目Data(intIdx).intByte = strData(7)
+        gudt項目Data(intI).strName = strData(1).Trim
+        gudt項目Data(intI).intFlag = strData(2)
+        gudt項目Data(intI).intColam = strData(3)
+        gudt項目Data(intI).intCheck = strData(4)
+        gudt項目Data(intI).intNumeric = strData(5)
+        gudt項目Data(intI).intZero = strData(6)
+        gudt項目Data(intI).intByte = strData(7)
         ' The widest column is tracked only for items whose Flag is above 0, so hidden items do
         ' not widen the layout. The maximum is never reset here, so a second load keeps any larger
         ' earlier width. Example: starting below 14, widths 14 with Flag 2 and 30 with Flag 0
         ' leave the maximum at 14.
-        If gudt項目Data(intIdx).intFlag > 0 Then
-            If gudt項目Data(intIdx).intColam > gintMax_URTZMcolam Then
-                gintMax_URTZMcolam = gudt項目Data(intIdx).intColam
+        If gudt項目Data(intI).intFlag > 0 Then
+            If gudt項目Data(intI).intColam > gintMax_URTZMcolam Then
+                gintMax_URTZMcolam = gudt項目Data(intI).intColam
             End If
         End If
     End Sub
@@ -437,41 +435,39 @@ Partial Public Class FrmMT0591_変更
     '****************************************************************************
     Private Sub sub帳票ヘッダー項目定義変換処理(ByVal strData() As String, ByVal intI As Integer)
 
-        Dim intIdx As Integer
-        intIdx = intI
 
         ' Fields are taken as they stand, without Trim, so spaces around the commas stay in the
         ' header text. Any line shorter than 31 fields throws IndexOutOfRangeException.
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm1 = strData(1)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm2 = strData(2)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm3 = strData(3)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm4 = strData(4)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm5 = strData(5)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm6 = strData(6)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm7 = strData(7)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm8 = strData(8)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm9 = strData(9)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm10 = strData(10)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm11 = strData(11)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm12 = strData(12)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm13 = strData(13)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm14 = strData(14)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm15 = strData(15)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm16 = strData(16)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm17 = strData(17)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm18 = strData(18)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm19 = strData(19)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm20 = strData(20)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm21 = strData(21)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm22 = strData(22)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm23 = strData(23)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm24 = strData(24)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm25 = strData(25)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm26 = strData(26)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm27 = strData(27)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm28 = strData(28)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm29 = strData(29)
-        gudt帳票ヘッダー項目Data(intIdx).mstrHeaderNm30 = strData(30)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm1 = strData(1)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm2 = strData(2)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm3 = strData(3)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm4 = strData(4)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm5 = strData(5)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm6 = strData(6)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm7 = strData(7)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm8 = strData(8)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm9 = strData(9)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm10 = strData(10)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm11 = strData(11)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm12 = strData(12)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm13 = strData(13)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm14 = strData(14)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm15 = strData(15)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm16 = strData(16)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm17 = strData(17)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm18 = strData(18)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm19 = strData(19)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm20 = strData(20)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm21 = strData(21)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm22 = strData(22)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm23 = strData(23)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm24 = strData(24)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm25 = strData(25)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm26 = strData(26)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm27 = strData(27)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm28 = strData(28)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm29 = strData(29)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm30 = strData(30)
     End Sub
 
 End Class

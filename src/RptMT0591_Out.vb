@@ -97,18 +97,14 @@ Public Class RptMT0591_Out
     End Sub
     '－－ データ取得処理（レコード毎の処理） --
     Private Sub RptMT0591_Out_FetchData(ByVal sender As Object, ByVal eArgs As DataDynamics.ActiveReports.ActiveReport.FetchEventArgs) Handles Me.FetchData
-        Dim intIdx As Integer
-
         'データの終端チェック
         If mintI > mintDataMax - 1 Then
             eArgs.EOF = True
             Exit Sub
         End If
 
-        intIdx = mintI
-
         'データフィールドの設定
-        If mintI = 0 Or gudtURTZ(intIdx).mintERR = 0 Then
+        If mintI = 0 Or gudtURTZ(mintI).mintERR = 0 Then
             Detail.Visible = False
         Else
             ' Counts only shown rows, so hidden records do not break the alternating shade.
@@ -117,20 +113,20 @@ Public Class RptMT0591_Out
             ' LINE shows the array index of the record, not the printed row number.
             Fields("LINE").Value = Format(mintI, "#0")
             ' Prints the 8-digit integer with slashes, e.g. 12345678 becomes "1234/56/78".
-            Fields("SDATE").Value = Format(gudtURTZ(intIdx).mintSDATE, "0000/00/00")
-            Fields("TENPO").Value = Format(gudtURTZ(intIdx).mintTENPO, "#0")
-            Fields("REGNO").Value = Format(gudtURTZ(intIdx).mintREGNO, "#0")
-            Fields("DENP").Value = Format(gudtURTZ(intIdx).mintDENP, "#0")
-            Fields("GYO").Value = Format(gudtURTZ(intIdx).mintGYO, "#0")
-            Fields("JAN").Value = Format(gudtURTZ(intIdx).mlngJAN, "#0")
+            Fields("SDATE").Value = Format(gudtURTZ(mintI).mintSDATE, "0000/00/00")
+            Fields("TENPO").Value = Format(gudtURTZ(mintI).mintTENPO, "#0")
+            Fields("REGNO").Value = Format(gudtURTZ(mintI).mintREGNO, "#0")
+            Fields("DENP").Value = Format(gudtURTZ(mintI).mintDENP, "#0")
+            Fields("GYO").Value = Format(gudtURTZ(mintI).mintGYO, "#0")
+            Fields("JAN").Value = Format(gudtURTZ(mintI).mlngJAN, "#0")
             ' Code 9 is labelled as unprocessed. Every other nonzero code is labelled as a
             ' processing error.
-            If gudtURTZ(intIdx).mintERR = 9 Then
+            If gudtURTZ(mintI).mintERR = 9 Then
                 Fields("ERRTYPE").Value = "未処理エラー"
             Else
                 Fields("ERRTYPE").Value = "処理エラー"
             End If
-            Fields("ERR").Value = gudtURTZ(intIdx).mstrErr
+            Fields("ERR").Value = gudtURTZ(mintI).mstrErr
         End If
 
         ' Advances for hidden records too, so the end check and the progress bar both count every

@@ -118,47 +118,43 @@ Partial Public Class mFrmMT0591
 	End Sub
 
 	Private Sub subSyohn_Data_Set(ByVal intline As Integer)
-		Dim intCOUNT As Integer
-
-		intCOUNT = intline
-
 		' A field is overwritten from the product master only when its 項目 flag is 0.
 		If gudt項目Data(13).intFlag = 0 Then
-			gudtURTZ(intCOUNT).mlngTANTO = gobjSyohn.mudtSYOHN(0).mlngTANTO
+			gudtURTZ(intline).mlngTANTO = gobjSyohn.mudtSYOHN(0).mlngTANTO
 		End If
 		If gudt項目Data(14).intFlag = 0 Then '仕入先
-			gudtURTZ(intCOUNT).mintSIIRE = gobjSyohn.mudtSYOHN(0).mintSIIRE
+			gudtURTZ(intline).mintSIIRE = gobjSyohn.mudtSYOHN(0).mintSIIRE
 		End If
 		If gudt項目Data(15).intFlag = 0 Then 'メーカー
-			gudtURTZ(intCOUNT).mintMAKER = gobjSyohn.mudtSYOHN(0).mintMAKER
+			gudtURTZ(intline).mintMAKER = gobjSyohn.mudtSYOHN(0).mintMAKER
 		End If
 		If gudt項目Data(16).intFlag = 0 Then '部門
-			gudtURTZ(intCOUNT).mintBUMON = gobjSyohn.mudtSYOHN(0).mintBUMON
+			gudtURTZ(intline).mintBUMON = gobjSyohn.mudtSYOHN(0).mintBUMON
 		End If
 		If gudt項目Data(20).intFlag = 0 Then
-			gudtURTZ(intCOUNT).mintITAK = gobjSyohn.mudtSYOHN(0).mintITAK
+			gudtURTZ(intline).mintITAK = gobjSyohn.mudtSYOHN(0).mintITAK
 		End If
 		If gudt項目Data(53).intFlag = 0 Then 'メーカー品番
-			gudtURTZ(intCOUNT).mstrHINBAN = gobjSyohn.mudtSYOHN(0).mstrHINBAN
+			gudtURTZ(intline).mstrHINBAN = gobjSyohn.mudtSYOHN(0).mstrHINBAN
 		End If
 		If gudt項目Data(54).intFlag = 0 Then '色コード
-			gudtURTZ(intCOUNT).mintCOLONO = gobjSyohn.mudtSYOHN(0).mintCOLONO
+			gudtURTZ(intline).mintCOLONO = gobjSyohn.mudtSYOHN(0).mintCOLONO
 		End If
 		If gudt項目Data(55).intFlag = 0 Then 'サイズNo
-			gudtURTZ(intCOUNT).mintSIZENO = gobjSyohn.mudtSYOHN(0).mintSIZENO
+			gudtURTZ(intline).mintSIZENO = gobjSyohn.mudtSYOHN(0).mintSIZENO
 		End If
 		If gudt項目Data(56).intFlag = 0 Then '季節
-			gudtURTZ(intCOUNT).mintKISETU = gobjSyohn.mudtSYOHN(0).mintKISETU
+			gudtURTZ(intline).mintKISETU = gobjSyohn.mudtSYOHN(0).mintKISETU
 		End If
 		If gudt項目Data(57).intFlag = 0 Then '色名
-			gudtURTZ(intCOUNT).mstrCOLOR = gobjSyohn.mudtSYOHN(0).mstrCOLOR
+			gudtURTZ(intline).mstrCOLOR = gobjSyohn.mudtSYOHN(0).mstrCOLOR
 		End If
 		If gudt項目Data(58).intFlag = 0 Then 'サイズ名
-			gudtURTZ(intCOUNT).mstrSSIZE = gobjSyohn.mudtSYOHN(0).mstrSSIZE
+			gudtURTZ(intline).mstrSSIZE = gobjSyohn.mudtSYOHN(0).mstrSSIZE
 		End If
 
 		If gudt項目Data(22).intFlag = 0 Then   '税区分
-			gudtURTZ(intCOUNT).mintTAXKUBN = gobjSyohn.mudtSYOHN(0).mintURITAX
+			gudtURTZ(intline).mintTAXKUBN = gobjSyohn.mudtSYOHN(0).mintURITAX
 		End If
 	End Sub
 
@@ -428,17 +424,15 @@ L_500_Read_Stream:
 			MsgBox("対象店舗が設定されていません。")
 		Else
 			Dim intLoop As Integer
-			Dim intTMpTenpo As Integer
 
 			With gFrm店舗選択
 				gintTenpo_max = 0
 
 				For intLoop = 0 To .mintTenpo_Max - 1
 					If .mudtTENPO_SET(intLoop).blnTSEL = True Then
-						intTMpTenpo = .mudtTENPO_SET(intLoop).intCd
 						gintTenpo_max = gintTenpo_max + 1
 						ReDim Preserve gintTenpo(gintTenpo_max)
-						gintTenpo(gintTenpo_max) = intTMpTenpo
+						gintTenpo(gintTenpo_max) = .mudtTENPO_SET(intLoop).intCd
 					End If
 				Next
 			End With
@@ -556,12 +550,9 @@ L_500_Read_Stream:
 
 	Private Function FncWrite_Item_main(ByVal intLine As Integer) As Boolean
 		Dim blnResult As Boolean = True
-		Dim intCount As Integer
-
-		intCount = intLine
 		' 旧データ(１行)または新データ(２行)の場合の処理
 
-		If gudtURTZ(intCount).mintLine = 999 Then
+		If gudtURTZ(intLine).mintLine = 999 Then
 			' L行の場合の処理
 			gintWriteLine = gintWriteLine + 1
 			subURTZM_Set(intLine)

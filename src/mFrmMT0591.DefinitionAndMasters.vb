@@ -325,35 +325,34 @@ Partial Public Class mFrmMT0591
     ''' non-numeric value throws InvalidCastException. The name is stored untrimmed.
     ''' </summary>
     Private Sub sub各項目定義変換処理(strData() As String, intI As Integer)
-        Dim intj As Integer = intI
-        gudt項目Data(intj).strDummy = strData(0)
-        gudt項目Data(intj).strName = strData(1)
-        gudt項目Data(intj).intFlag = strData(2)
-        gudt項目Data(intj).intColam = strData(3)
-        gudt項目Data(intj).intCheck = strData(4)
-        gudt項目Data(intj).intNumeric = strData(5)
-        gudt項目Data(intj).intZero = strData(6)
-        gudt項目Data(intj).intByte = strData(7)
-        gudt項目Data(intj).intNull = strData(8)
+        gudt項目Data(intI).strDummy = strData(0)
+        gudt項目Data(intI).strName = strData(1)
+        gudt項目Data(intI).intFlag = strData(2)
+        gudt項目Data(intI).intColam = strData(3)
+        gudt項目Data(intI).intCheck = strData(4)
+        gudt項目Data(intI).intNumeric = strData(5)
+        gudt項目Data(intI).intZero = strData(6)
+        gudt項目Data(intI).intByte = strData(7)
+        gudt項目Data(intI).intNull = strData(8)
 
         ' Slots below 100 are URTZM columns, 100 to 199 are URTZT columns, and 200 and up are file
         ' entries that fall outside both branches. Only entries with a positive flag raise a
         ' maximum. For example, 店舗 with flag 1 and column 3, 商品 with flag 1 and column 12, and
         ' 伝票日付 with flag 0 and column 20 give 12 from these three alone.
         If intI < 100 Then
-            If gudt項目Data(intj).intFlag > 0 AndAlso gudt項目Data(intj).intColam > gintMax_URTZMcolam Then
-                gintMax_URTZMcolam = gudt項目Data(intj).intColam
+            If gudt項目Data(intI).intFlag > 0 AndAlso gudt項目Data(intI).intColam > gintMax_URTZMcolam Then
+                gintMax_URTZMcolam = gudt項目Data(intI).intColam
 
             End If
         ElseIf intI < 200 Then
-            If gudt項目Data(intj).intFlag > 0 AndAlso gudt項目Data(intj).intColam > gintMax_URTZTcolam Then
-                gintMax_URTZTcolam = gudt項目Data(intj).intColam
+            If gudt項目Data(intI).intFlag > 0 AndAlso gudt項目Data(intI).intColam > gintMax_URTZTcolam Then
+                gintMax_URTZTcolam = gudt項目Data(intI).intColam
 
             End If
         End If
 
-        If gudt項目Data(intj).intFlag > 0 AndAlso gudt項目Data(intj).intColam > gintMax_URTZMcolam Then
-            gintMax_URTZMcolam = gudt項目Data(intj).intColam
+        If gudt項目Data(intI).intFlag > 0 AndAlso gudt項目Data(intI).intColam > gintMax_URTZMcolam Then
+            gintMax_URTZMcolam = gudt項目Data(intI).intColam
 
         End If
 
@@ -366,8 +365,7 @@ Partial Public Class mFrmMT0591
     ''' </summary>
     Private Sub subＣｏｍｍａｎｄ項目定義変換処理(strData() As String)
 
-        Dim intj As Integer = 0
-        For intC As Integer = intj To strData.GetUpperBound(0)
+        For intC As Integer = 0 To strData.GetUpperBound(0)
             Select Case intC
                 Case 0
                     gudtCommandData(1).mstrConnand = strData(0)
@@ -390,40 +388,39 @@ Partial Public Class mFrmMT0591
     ''' fields or it throws IndexOutOfRangeException.
     ''' </summary>
     Private Sub sub帳票ヘッダー項目定義変換処理(strData() As String, intI As Integer)
-        Dim intj As Integer = intI
 
 
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm1 = strData(1)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm2 = strData(2)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm3 = strData(3)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm4 = strData(4)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm5 = strData(5)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm6 = strData(6)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm7 = strData(7)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm8 = strData(8)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm9 = strData(9)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm10 = strData(10)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm11 = strData(11)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm12 = strData(12)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm13 = strData(13)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm14 = strData(14)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm15 = strData(15)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm1 = strData(1)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm2 = strData(2)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm3 = strData(3)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm4 = strData(4)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm5 = strData(5)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm6 = strData(6)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm7 = strData(7)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm8 = strData(8)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm9 = strData(9)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm10 = strData(10)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm11 = strData(11)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm12 = strData(12)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm13 = strData(13)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm14 = strData(14)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm15 = strData(15)
 
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm16 = strData(16)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm17 = strData(17)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm18 = strData(18)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm19 = strData(19)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm20 = strData(20)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm21 = strData(21)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm22 = strData(22)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm23 = strData(23)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm24 = strData(24)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm25 = strData(25)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm26 = strData(26)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm27 = strData(27)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm28 = strData(28)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm29 = strData(29)
-        gudt帳票ヘッダー項目Data(intj).mstrHeaderNm30 = strData(30)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm16 = strData(16)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm17 = strData(17)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm18 = strData(18)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm19 = strData(19)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm20 = strData(20)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm21 = strData(21)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm22 = strData(22)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm23 = strData(23)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm24 = strData(24)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm25 = strData(25)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm26 = strData(26)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm27 = strData(27)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm28 = strData(28)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm29 = strData(29)
+        gudt帳票ヘッダー項目Data(intI).mstrHeaderNm30 = strData(30)
     End Sub
 #End Region
 

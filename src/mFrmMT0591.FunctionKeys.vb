@@ -620,7 +620,6 @@ Partial Public Class mFrmMT0591
     '''------------------------------------------------------------------------------------------
     Private Sub subＣＳＶ書出処理()
 
-        Dim strPath As String
         Dim intAns As Integer
 
 
@@ -647,8 +646,6 @@ Partial Public Class mFrmMT0591
         '書出ファイル選択画面処理
         Call gobjCommDB.pfcCSV_Write_Main()
 
-        'strFile_Name保存
-        strPath = gobjCommDB.mstrCSV_Write_File_Name
         intAns = gobjCommDB.mintCSV_Write_Status
 
         '処理状況チェック
@@ -753,19 +750,6 @@ Partial Public Class mFrmMT0591
 
         Dim stROW_DATA As String
         Dim intCsv_Cot As Integer
-        Dim strHeadNm(8) As String
-        Dim strINT As Integer
-
-        strINT = 1
-
-        strHeadNm(1) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm1
-        strHeadNm(2) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm2
-        strHeadNm(3) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm3
-        strHeadNm(4) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm4
-        strHeadNm(5) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm5
-        strHeadNm(6) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm6
-        strHeadNm(7) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm7
-        strHeadNm(8) = gudt帳票ヘッダー項目Data(strINT).mstrHeaderNm8
 
         '行バッファクリア
         stROW_DATA = ""

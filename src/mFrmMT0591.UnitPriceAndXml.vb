@@ -46,13 +46,12 @@ Partial Public Class mFrmMT0591
         ' is whatever product record was loaded there last, so the product lookup for this line
         ' has to happen before this call.
         With gobjSyohn
-            Dim intCNT As Integer = 0
-            decDKIN = .mudtSYOHN(intCNT).mdecDKIN
-            decDKINS = .mudtSYOHN(intCNT).mdecDKINS
-            decUKIN = .mudtSYOHN(intCNT).mdecUKIN
-            decUKINS = .mudtSYOHN(intCNT).mdecUKINS
-            decURKIN = .mudtSYOHN(intCNT).mdecUKIN
-            decURKINS = .mudtSYOHN(intCNT).mdecUKINS
+            decDKIN = .mudtSYOHN(0).mdecDKIN
+            decDKINS = .mudtSYOHN(0).mdecDKINS
+            decUKIN = .mudtSYOHN(0).mdecUKIN
+            decUKINS = .mudtSYOHN(0).mdecUKINS
+            decURKIN = .mudtSYOHN(0).mdecUKIN
+            decURKINS = .mudtSYOHN(0).mdecUKINS
         End With
 
         ' i is the row of gudtURTZ being completed. Every step below reads and writes only that

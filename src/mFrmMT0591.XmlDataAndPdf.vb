@@ -116,8 +116,6 @@ Partial Public Class mFrmMT0591
             ' after it.
             .pfcCSV_Write_Main()
 
-            Dim strOUTPUT_Filename As String
-            strOUTPUT_Filename = .mstrCSV_Write_File_Name
             subPDFFile_Out = .mintCSV_Write_Status
 
             ' Status 0, 1 and 2 show messages 29, 22 and 23. Any other status shows message 20 and
