@@ -339,35 +339,34 @@ Partial Public Class FrmMT0591_変更
         CntHP.mcntHP_Disp()
 
         CntFP.mcntFPintF_FUNC(0) = True
-        CntFP.mcntFPintF_FUNC(1) = True
-        CntFP.mcntFPstrL_NAME(1) = "F1"
-        CntFP.mcntFPstrB_NAME(1) = "戻る"
-        CntFP.mcntFPcolBColor(1) = Color.LightCoral
-        CntFP.mcntFPcolFColor(1) = Color.Black
-        CntFP.mcntFPintF_FUNC(3) = True
-        CntFP.mcntFPstrL_NAME(3) = "F3"
-        CntFP.mcntFPstrB_NAME(3) = "中止"
-        CntFP.mcntFPcolBColor(3) = Color.LightPink
-        CntFP.mcntFPcolFColor(3) = Color.Red
+        CntFP.mcntFPintF_FUNC(C_F戻る) = True
+        CntFP.mcntFPstrL_NAME(C_F戻る) = "F1"
+        CntFP.mcntFPstrB_NAME(C_F戻る) = "戻る"
+        CntFP.mcntFPcolBColor(C_F戻る) = Color.LightCoral
+        CntFP.mcntFPcolFColor(C_F戻る) = Color.Black
+        CntFP.mcntFPintF_FUNC(C_F中止) = True
+        CntFP.mcntFPstrL_NAME(C_F中止) = "F3"
+        CntFP.mcntFPstrB_NAME(C_F中止) = "中止"
+        CntFP.mcntFPcolBColor(C_F中止) = Color.LightPink
+        CntFP.mcntFPcolFColor(C_F中止) = Color.Red
 
-        CntFP.mcntFPintF_FUNC(8) = True
-        CntFP.mcntFPstrL_NAME(8) = "F8"
-        CntFP.mcntFPstrB_NAME(8) = "読込"
-        CntFP.mcntFPcolBColor(8) = gcolB新規
-        CntFP.mcntFPcolFColor(8) = gcolF新規
-        CntFP.mcntFPintF_FUNC(9) = True
-        CntFP.mcntFPstrL_NAME(9) = "F9"
-        CntFP.mcntFPstrB_NAME(9) = "書出"
-        CntFP.mcntFPcolBColor(9) = gcolB削除
-        CntFP.mcntFPcolFColor(9) = gcolF削除
+        CntFP.mcntFPintF_FUNC(C_F読込) = True
+        CntFP.mcntFPstrL_NAME(C_F読込) = "F8"
+        CntFP.mcntFPstrB_NAME(C_F読込) = "読込"
+        CntFP.mcntFPcolBColor(C_F読込) = gcolB新規
+        CntFP.mcntFPcolFColor(C_F読込) = gcolF新規
+        CntFP.mcntFPintF_FUNC(C_F書出) = True
+        CntFP.mcntFPstrL_NAME(C_F書出) = "F9"
+        CntFP.mcntFPstrB_NAME(C_F書出) = "書出"
+        CntFP.mcntFPcolBColor(C_F書出) = gcolB削除
+        CntFP.mcntFPcolFColor(C_F書出) = gcolF削除
 
-        ' The reset button sits in slot 5 though its label reads F10. Case 5 in the handler runs
-        ' it, so slot, label and case must change together.
-        CntFP.mcntFPintF_FUNC(5) = True
-        CntFP.mcntFPstrL_NAME(5) = "F10"
-        CntFP.mcntFPstrB_NAME(5) = "初期化"
-        CntFP.mcntFPcolBColor(5) = Color.LightGray
-        CntFP.mcntFPcolFColor(5) = Color.Black
+        ' The reset button sits in slot C_F初期化 (5) though its label reads F10.
+        CntFP.mcntFPintF_FUNC(C_F初期化) = True
+        CntFP.mcntFPstrL_NAME(C_F初期化) = "F10"
+        CntFP.mcntFPstrB_NAME(C_F初期化) = "初期化"
+        CntFP.mcntFPcolBColor(C_F初期化) = Color.LightGray
+        CntFP.mcntFPcolFColor(C_F初期化) = Color.Black
 
         CntFP.mcntFPintF_FUNC(C_F確定) = True
         CntFP.mcntFPstrL_NAME(C_F確定) = "F12"
@@ -387,9 +386,9 @@ Partial Public Class FrmMT0591_変更
     End Sub
     Private Sub FrmMT0591_変更_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-        ' Keys.F1 is 112 and Keys.F12 is 123, so only F1 to F12 pass and become 1 to 12 (F12: 123
-        ' - 112 + 1 = 12). Exit Sub keeps function keys out of the arrow and Enter handling below.
-        If 111 < e.KeyCode And e.KeyCode <= 111 + 12 Then
+        ' Only F1 to F12 pass and become 1 to 12. Exit Sub keeps function keys out of the arrow
+        ' and Enter handling below.
+        If Keys.F1 <= e.KeyCode And e.KeyCode <= Keys.F12 Then
             CntFP.cntFkey_Down_Chk(e.KeyCode - Keys.F1 + 1)
             Exit Sub
         End If
@@ -432,35 +431,35 @@ Partial Public Class FrmMT0591_変更
 
         Select Case e
 
-            Case 1  'F1
+            Case C_F戻る  'F1
 
                 ' The flag is cleared before closing so the caller sees the dialog as backed out.
                 gblnSetFlag = False
                 Me.Close()
 
-            Case 3
+            Case C_F中止
 
                 ' Abort redisplays the definition through sub定義_Disp, the same call that fills the
                 ' screen on start.
                 Call sub定義_Disp()
 
-            Case 8
+            Case C_F読込
 
                 Call Fnc定義検索処理_Main()
                 ' The screen is repainted after loading so the new definition shows at once.
                 Me.Refresh()
 
-            Case 9
+            Case C_F書出
 
                 Call Fnc定義書出処理_Main()
                 Me.Refresh()
 
-            Case 5
+            Case C_F初期化
 
                 Call sub初期化_Disp()
                 Me.Refresh()
 
-            Case 12
+            Case C_F確定
 
                 ' Confirm runs only after the duplicate check passes, and the flag is set only on
                 ' that path.
@@ -545,18 +544,18 @@ Partial Public Class FrmMT0591_変更
         ' A read-only user keeps only F1. The key numbers set here must match the cases in
         ' CntFP_cntFkey_Down.
         If gblnRead_only = True Then
-            Fkey(1) = True
-            Fkey(3) = False
-            Fkey(5) = False
-            Fkey(8) = False
-            Fkey(9) = False
+            Fkey(C_F戻る) = True
+            Fkey(C_F中止) = False
+            Fkey(C_F初期化) = False
+            Fkey(C_F読込) = False
+            Fkey(C_F書出) = False
             Fkey(C_F確定) = False
         Else
-            Fkey(1) = True
-            Fkey(3) = True
-            Fkey(5) = True
-            Fkey(8) = True
-            Fkey(9) = True
+            Fkey(C_F戻る) = True
+            Fkey(C_F中止) = True
+            Fkey(C_F初期化) = True
+            Fkey(C_F読込) = True
+            Fkey(C_F書出) = True
             Fkey(C_F確定) = True
         End If
 

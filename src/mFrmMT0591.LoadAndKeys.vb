@@ -372,16 +372,16 @@ Partial Public Class mFrmMT0591
 
         ' Holding Shift shows panel set 2. KeyUp switches back to set 1 when Shift is
         ' released.
-        If e.KeyCode = 16 Then '16:SHIFT
+        If e.KeyCode = Keys.ShiftKey Then
             Call CntFP.cntsubFP_Disp(2)
 
-        ElseIf e.KeyCode >= 112 And e.KeyCode <= 123 + 12 Then
+        ElseIf e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F24 Then
             '*******************************************************************************
             'Functionキー入力処理
             '*******************************************************************************
-            Call CntFP.cntFkey_Down_Chk(e.KeyCode - 111)
+            Call CntFP.cntFkey_Down_Chk(e.KeyCode - Keys.F1 + 1)
 
-        ElseIf e.KeyCode = 36 Then '36:HOME
+        ElseIf e.KeyCode = Keys.Home Then
         End If
     End Sub
 
@@ -400,7 +400,7 @@ Partial Public Class mFrmMT0591
     '**********************************************************************************
     Private Sub FrmMT0591_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
-        If e.KeyCode = 16 Then '16:SHIFT
+        If e.KeyCode = Keys.ShiftKey Then
             Call CntFP.cntsubFP_Disp(1)
         End If
 
