@@ -188,7 +188,7 @@ Partial Public Class FrmMT0591_変更
     ''' the pattern.
     ''' </summary>
     Private Function Fnc定義_write_File_Get() As Integer
-        Dim strWK2, strWK3 As String
+        Dim strFileName, strFolder As String
         Dim intRtn As Integer
         Dim index As Integer
 
@@ -218,23 +218,23 @@ Partial Public Class FrmMT0591_変更
                 '最後のパス区切りを捜す
                 index = .FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 '最後の文字から後がファイル名
-                strWK2 = .FileName.Substring(index + 1)
+                strFileName = .FileName.Substring(index + 1)
                 'ファイル名のチェック
-                If strWK2.ToUpper Like gobjCommDB.mstrCSV_Write_Name.ToUpper Then
+                If strFileName.ToUpper Like gobjCommDB.mstrCSV_Write_Name.ToUpper Then
                 Else
                     ' A name that does not match is retried with "MT0591_" in front. "abc.xml"
                     ' becomes "MT0591_abc.xml" and passes, while "abc.txt" still fails and returns
                     ' 3.
-                    strWK2 = "MT0591_" + .FileName.Substring(index + 1)
+                    strFileName = "MT0591_" + .FileName.Substring(index + 1)
                 End If
 
                 '最後の文字までがフォルダーパス
-                strWK3 = .FileName.Substring(0, index + 1)
-                If strWK2.ToUpper Like gobjCommDB.mstrCSV_Write_Name.ToUpper Then
-                    gobjCommDB.mstrCSV_Write_File_Name = strWK3 & strWK2
+                strFolder = .FileName.Substring(0, index + 1)
+                If strFileName.ToUpper Like gobjCommDB.mstrCSV_Write_Name.ToUpper Then
+                    gobjCommDB.mstrCSV_Write_File_Name = strFolder & strFileName
 
                 Else
-                    MsgBox("売上ＣＳＶ取込定義ファイル以外 : " + strWK2 + " が選択されました。", MsgBoxStyle.OkOnly)  'MOD 2009/05/07 NOTEの置き換え(MsgBox関数)
+                    MsgBox("売上ＣＳＶ取込定義ファイル以外 : " + strFileName + " が選択されました。", MsgBoxStyle.OkOnly)  'MOD 2009/05/07 NOTEの置き換え(MsgBox関数)
                     intRtn = 3
                 End If
             Else
@@ -474,7 +474,7 @@ Exit_Final:
     ''' pattern.
     ''' </summary>
     Private Function fnc定義_Read_File_Get() As Integer
-        Dim StrWK As String
+        Dim strFileName As String
         Dim index As Integer
         Dim intRtn As Integer
 
@@ -509,15 +509,15 @@ Exit_Final:
                 index = .FileName.LastIndexOf(IO.Path.DirectorySeparatorChar)
                 '最後の文字から後がファイル名
                 'ファイル名のチェック 2009/05/07 NOTEの置き換え(LIKE演算子)
-                StrWK = .FileName.Substring(index + 1)
+                strFileName = .FileName.Substring(index + 1)
 
                 ' Only a name starting with "MT0591_" and ending in ".XML", in any case, is
                 ' accepted. The file's creation time is kept with the path.
-                If StrWK.ToUpper Like gobjCommDB.mstrCSV_Raed_Name.ToUpper Then
+                If strFileName.ToUpper Like gobjCommDB.mstrCSV_Raed_Name.ToUpper Then
                     gobjCommDB.mstrCSV_Read_File_Name = .FileName
                     gobjCommDB.mstrCSV_Raed_File_DateTime = IO.File.GetCreationTime(.FileName)
                 Else
-                    MsgBox("売上ＣＳＶ取込定義ファイル以外 : " + StrWK + " が選択されました。", MsgBoxStyle.OkOnly)   'MOD 2009/05/07 NOTEの置き換え(MsgBox関数)
+                    MsgBox("売上ＣＳＶ取込定義ファイル以外 : " + strFileName + " が選択されました。", MsgBoxStyle.OkOnly)   'MOD 2009/05/07 NOTEの置き換え(MsgBox関数)
                     intRtn = 3
                 End If
 

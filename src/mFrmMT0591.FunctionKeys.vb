@@ -749,22 +749,20 @@ Partial Public Class mFrmMT0591
     Private Function fncCSV_Write_Title() As Boolean
 
         Dim stROW_DATA As String
-        Dim intCsv_Cot As Integer
 
         '行バッファクリア
         stROW_DATA = ""
 
-        intCsv_Cot = 0
         ' The title row is built from entry 0 of the header table. Eight names, each followed by a
         ' comma.
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm1 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm2 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm3 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm4 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm5 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm6 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm7 & ","
-        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(intCsv_Cot).mstrHeaderNm8 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm1 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm2 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm3 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm4 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm5 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm6 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm7 & ","
+        stROW_DATA = stROW_DATA & gudt帳票ヘッダー項目Data(0).mstrHeaderNm8 & ","
 
         If gobjCommDB.pfcCSV_Write_Item(gstrPGMID, True, stROW_DATA) = True Then
             '書き出し処理
